@@ -1,6 +1,7 @@
 Namespace ASP
     Public Class quality_qadashboard_aspx
         Inherits Global.Quality_QAHome
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -34,7 +35,7 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()> _
         Private Sub __BuildControlContent1(ByVal __ctrl As System.Web.UI.Control)
             Dim parser As System.Web.UI.IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 6050, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 672, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()> _
@@ -56,7 +57,7 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()> _
         Private Sub __BuildControl__control3(ByVal __ctrl As System.Web.UI.Control)
             Dim parser As System.Web.UI.IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6050, 1418, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(672, 73, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()> _
