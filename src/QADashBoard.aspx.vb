@@ -9,8 +9,9 @@ Imports Cylaza.Mediware.CAS.Domain
 Partial Class Quality_QAHome
     Inherits System.Web.UI.Page
     Dim _genFun As New GenFunction
-    <System.Web.Services.WebMethod()> _
+    <System.Web.Services.WebMethod(EnableSession:=True)> _
     Public Shared Function LoadIncident(ByVal paramData As Dictionary(Of String, String)) As String
+        Call New GenFunction().CheckSession()
         Dim chartDataTable As New DataTable
         Dim strbuill As New StringBuilder()
         Dim bll As New IncidentReportBLL

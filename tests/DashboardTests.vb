@@ -32,12 +32,13 @@ Public Class DashboardTests
         End Using
     End Sub
 
-    Private Shared Function LoadIncident(ByVal type As String) As String
-        Using client As New HttpClient()
-            Dim body As New StringContent("{""paramData"":{""type"":""" & type & """}}", Encoding.UTF8, "application/json")
-            Dim answer = client.PostAsync(Site & "/Quality/QADashBoard.aspx/LoadIncident", body).Result
-            Return New JavaScriptSerializer().Deserialize(Of Dictionary(Of String, String))(answer.Content.ReadAsStringAsync().Result)("d")
-        End Using
+    Private Shared Function LoadIncident(ByVal client As HttpClient, ByVal type As String) As HttpResponseMessage
+        Dim body As New StringContent("{""paramData"":{""type"":""" & type & """}}", Encoding.UTF8, "application/json")
+        Return client.PostAsync(Site & "/Quality/QADashBoard.aspx/LoadIncident", body).Result
+    End Function
+
+    Private Shared Function Graph(ByVal answer As HttpResponseMessage) As String
+        Return New JavaScriptSerializer().Deserialize(Of Dictionary(Of String, String))(answer.Content.ReadAsStringAsync().Result)("d")
     End Function
 
     Private Shared Sub AssertGraph(ByVal graph As String, ByVal xAxisName As String, ParamArray values As String())
@@ -60,9 +61,15 @@ Public Class DashboardTests
             Next
         End Using
         Dim day = Function(d As Integer) Date.Today.AddDays(-d).ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
-        AssertGraph(LoadIncident("TODAY"), "Today(" & day(0) & ")", "2", "1", "1")
-        AssertGraph(LoadIncident("WEEKLY"), day(7) & " - " & day(0), "3", "2", "1")
-        AssertGraph(LoadIncident("MONTHLY"), day(30) & " - " & day(0), "4", "2", "2")
-        Assert.Equal("", LoadIncident("YEARLY"))
+        Using client As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False})
+            Dim answer = LoadIncident(client, "TODAY")
+            Assert.Equal(HttpStatusCode.Found, answer.StatusCode)
+            Assert.Equal("/Login.aspx", Path(answer))
+            client.GetAsync(Site & "/Login.aspx?user=tester").Wait()
+            AssertGraph(Graph(LoadIncident(client, "TODAY")), "Today(" & day(0) & ")", "2", "1", "1")
+            AssertGraph(Graph(LoadIncident(client, "WEEKLY")), day(7) & " - " & day(0), "3", "2", "1")
+            AssertGraph(Graph(LoadIncident(client, "MONTHLY")), day(30) & " - " & day(0), "4", "2", "2")
+            Assert.Equal("", Graph(LoadIncident(client, "YEARLY")))
+        End Using
     End Sub
 End Class
