@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Partial Public Class Quality_QAHome
+Partial Public Class Quality_QADashBoard
 
     '''<summary>
     '''divLoadMessage control.

@@ -6,7 +6,7 @@ Imports Cylaza.Mediware.CAS.Domain
 #End Region
 
 
-Partial Class Quality_QAHome
+Partial Class Quality_QADashBoard
     Inherits System.Web.UI.Page
     Dim _genFun As New GenFunction
     <System.Web.Services.WebMethod(EnableSession:=True)> _

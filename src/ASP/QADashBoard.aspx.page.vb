@@ -1,6 +1,6 @@
 Namespace ASP
     Public Class quality_qadashboard_aspx
-        Inherits Global.Quality_QAHome
+        Inherits Global.Quality_QADashBoard
         Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
