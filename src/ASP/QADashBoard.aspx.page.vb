@@ -72,15 +72,11 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()> _
         Private Sub __BuildControlContent2(ByVal __ctrl As System.Web.UI.Control)
-            Dim progress As System.Web.UI.UpdateProgress
-            Dim panel As System.Web.UI.UpdatePanel
             Dim parser As System.Web.UI.IParserAccessor = __ctrl
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    "))
-            progress = __BuildControldivLoadMessage()
-            parser.AddParsedSubObject(progress)
+            parser.AddParsedSubObject(__BuildControldivLoadMessage())
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    "))
-            panel = __BuildControlUpdatePanel1()
-            parser.AddParsedSubObject(panel)
+            parser.AddParsedSubObject(__BuildControlUpdatePanel1())
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf))
         End Sub
 
